@@ -1,0 +1,138 @@
+Imports System.Reflection
+Imports FreenauteSTART
+Imports Microsoft.Win32
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+'Les tâches de Main_Frm, par ses boutons, ses menus et ses champs, comme le programme les assemble.
+Public Class MainFrmTests
+    Implements IDisposable
+
+    Shared ReadOnly AppDir As String = Application.StartupPath
+    Shared ReadOnly Conf As String = Path.Combine(AppDir, "conf.ini")
+    Shared ReadOnly LogFile As String = Path.Combine(AppDir, "Log.log")
+    Shared ReadOnly ErrorLog As String = Path.Combine(AppDir, "errorFile.log")
+
+    Public Sub New()
+        For Each f In {Conf, LogFile, ErrorLog}
+            File.Delete(f)
+        Next
+        FreenauteSTART.My.MySettings.Default.Reset()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f In Application.OpenForms.Cast(Of Form).ToList()
+            f.Dispose()
+        Next
+    End Sub
+
+    'Lance l'action en répondant à chaque boîte de message; rend "titre|texte" de chacune.
+    Shared Function Boxes(action As Action, Optional reply As DialogResult = DialogResult.OK) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim answered As New List(Of Form)
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   For Each f As Form In Application.OpenForms
+                                       Dim text = f.GetType.GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                                       If text IsNot Nothing AndAlso Not answered.Contains(f) Then
+                                           answered.Add(f)
+                                           seen.Add(f.Text & "|" & CStr(text.GetValue(f)))
+                                           f.DialogResult = reply
+                                           Exit For
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        action()
+        timer.Stop()
+        Return seen
+    End Function
+
+    Shared Function Msg(frm As Main_Frm, name As String) As String
+        Return CStr(GetType(Main_Frm).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm))
+    End Function
+
+    'Ouvre la fenêtre sans compte enregistré: MSG_2 est affiché.
+    Shared Function Open() As Main_Frm
+        Dim frm As New Main_Frm
+        Assert.Equal({"FreenauteSTART|" & Msg(frm, "MSG_2")}, Boxes(AddressOf frm.Show))
+        Return frm
+    End Function
+
+    Shared Sub Click(box As CheckBox)
+        GetType(CheckBox).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {EventArgs.Empty})
+    End Sub
+
+    <Fact>
+    Public Sub SaveWritesTheAccountEncryptedAndANewWindowReadsItBack()
+        Dim frm = Open()
+        frm.IDENT_TXT.Text = "12345678"
+        frm.CLEF_TXT.Text = ""
+        Assert.Equal({"FreenauteSTART|" & Msg(frm, "MSG_1")}, Boxes(AddressOf frm.SAVE_CONF_BTN.PerformClick))
+        Assert.False(File.Exists(Conf))
+
+        frm.CLEF_TXT.Text = "clefSecrete"
+        Assert.Equal({"FreenauteSTART|" & Msg(frm, "MSG_ENREGISTRE")}, Boxes(AddressOf frm.SAVE_CONF_BTN.PerformClick))
+        Dim stored = File.ReadAllText(Conf)
+        Assert.DoesNotContain("12345678", stored)
+        Assert.DoesNotContain("clefSecrete", stored)
+        Dim again As New Main_Frm
+        again.DECRYPT_CONF()
+        Assert.Equal("12345678", again.IDENT_TXT.Text)
+        Assert.Equal("clefSecrete", again.CLEF_TXT.Text)
+    End Sub
+
+    <Fact>
+    Public Sub AConfNotTheProgramsIsReportedAndLeavesTheFieldsEmpty()
+        File.WriteAllBytes(Conf, Enumerable.Range(1, 19).Select(Function(i) CByte(i * 13)).ToArray())
+        Dim frm As New Main_Frm
+        Assert.NotEmpty(Boxes(AddressOf frm.DECRYPT_CONF))
+        Assert.Matches("DecryptFile|DECryptConf", File.ReadAllText(ErrorLog))
+        Assert.Equal("", frm.IDENT_TXT.Text)
+        Assert.Equal("", frm.CLEF_TXT.Text)
+    End Sub
+
+    <Fact>
+    Public Sub StartBoxRegistersTheProgramToRunAtEachStart()
+        Dim frm = Open()
+        Dim runKey = "Software\Microsoft\Windows\CurrentVersion\Run"
+        Assert.Equal({"FreenauteSTART|" & Msg(frm, "MSG_1")}, Boxes(Sub() Click(frm.START_CHK)))
+        Assert.False(frm.START_CHK.Checked)
+
+        frm.IDENT_TXT.Text = "12345678"
+        frm.CLEF_TXT.Text = "clef"
+        Assert.Equal({"FreenauteSTART|" & Msg(frm, "MSG_START")}, Boxes(Sub() Click(frm.START_CHK)))
+        Assert.Equal(AppDir & "\FreenauteSTART.exe", Registry.CurrentUser.OpenSubKey(runKey).GetValue("FreenauteSTART"))
+
+        Assert.Empty(Boxes(Sub() Click(frm.START_CHK)))
+        Assert.Null(Registry.CurrentUser.OpenSubKey(runKey).GetValue("FreenauteSTART"))
+    End Sub
+
+    <Fact>
+    Public Sub NoUpdateBoxIsStored()
+        Dim frm = Open()
+        Assert.Equal({"FreenauteSTART|" & Msg(frm, "MSG_6")}, Boxes(Sub() Click(frm.NO_UPDT_CHK)))
+        Assert.Equal("1", FreenauteSTART.My.MySettings.Default.valNoUpdtAuto)
+    End Sub
+
+    <Fact>
+    Public Sub DeleteLogAnsweredYesRemovesIt()
+        File.WriteAllText(LogFile, "SMS envoyé")
+        Dim frm = Open()
+        Assert.Equal({Msg(frm, "MSG_5") & "|" & Msg(frm, "MSG_4"), "FreenauteSMS|" & Msg(frm, "MSG_5")},
+                     Boxes(AddressOf frm.DEL_LOG_MNU.PerformClick, DialogResult.Yes))
+        Assert.False(File.Exists(LogFile))
+    End Sub
+
+    <Fact>
+    Public Sub ClosingSavesThePcNameAndPosition()
+        Dim frm = Open()
+        frm.NAME_PC_TXT.Text = "Bureau"
+        frm.Location = New Point(40, 60)
+        frm.Close()
+        FreenauteSTART.My.MySettings.Default.Reload()
+        Dim again = Open()
+        Assert.Equal("Bureau", again.NAME_PC_TXT.Text)
+        Assert.Equal(New Point(40, 60), again.Location)
+    End Sub
+End Class
