@@ -25,7 +25,7 @@ Public Class Main_Frm
     Dim URL_3 As String = "http://editeur.example/?page_id=6"
     Dim URL_4 As String = "http://editeur.example/?page_id=175"
     Dim URL_5 As String = "http://editeur.example/?page_id=1442"
-    Dim URL_6 As String = "https://smsapi.free-mobile.fr/sendmsg?user="
+    Dim URL_6 As String = My.Settings.URL_6
     'UPDATE
     Dim FolderTemp As String = Environment.GetEnvironmentVariable("temp")
     Dim VersionUpdt As String = "2"

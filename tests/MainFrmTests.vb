@@ -5,19 +5,37 @@ Imports Microsoft.Win32
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 'Les tâches de Main_Frm, par ses boutons, ses menus et ses champs, comme le programme les assemble.
-Public Class MainFrmTests
+Partial Public Class MainFrmTests
     Implements IDisposable
 
     Shared ReadOnly AppDir As String = Application.StartupPath
     Shared ReadOnly Conf As String = Path.Combine(AppDir, "conf.ini")
     Shared ReadOnly LogFile As String = Path.Combine(AppDir, "Log.log")
     Shared ReadOnly ErrorLog As String = Path.Combine(AppDir, "errorFile.log")
+    Shared ReadOnly Outbox As String = Path.Combine(AppDir, "outbox")
+    Shared ReadOnly Phone As String = Path.Combine(Outbox, "12345678.txt")
+    Shared ReadOnly Site As String = Path.Combine(AppDir, "site")
+    Shared ReadOnly GatewayUrl As String
+
+    'Le stand-in de la passerelle SMS et du site de l'éditeur, sur un port libre, avec un seul compte.
+    Shared Sub New()
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        Dim port = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
+        probe.Stop()
+        Directory.CreateDirectory(Outbox)
+        Directory.CreateDirectory(Site)
+        File.WriteAllText(Path.Combine(AppDir, "accounts.txt"), "12345678 clefSecrete" & vbLf)
+        Stubs.Gateway.Serve(port, Path.Combine(AppDir, "accounts.txt"), Outbox, Site)
+        GatewayUrl = "http://127.0.0.1:" & port & "/"
+    End Sub
 
     Public Sub New()
-        For Each f In {Conf, LogFile, ErrorLog}
+        For Each f In {Conf, LogFile, ErrorLog, Phone}
             File.Delete(f)
         Next
         FreenauteSTART.My.MySettings.Default.Reset()
+        FreenauteSTART.My.MySettings.Default("URL_6") = GatewayUrl & "sendmsg?user="
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -58,6 +76,41 @@ Public Class MainFrmTests
         Assert.Equal({"FreenauteSTART|" & Msg(frm, "MSG_2")}, Boxes(AddressOf frm.Show))
         Return frm
     End Function
+
+    Shared Function Delivered() As String
+        Return If(File.Exists(Phone), File.ReadAllText(Phone), "")
+    End Function
+
+    'Enregistre le compte par la fenêtre, comme l'utilisateur.
+    Shared Sub SaveAccount()
+        Dim frm = Open()
+        frm.IDENT_TXT.Text = "12345678"
+        frm.CLEF_TXT.Text = "clefSecrete"
+        Boxes(AddressOf frm.SAVE_CONF_BTN.PerformClick)
+        frm.Dispose()
+    End Sub
+
+    'Le lancement fait à chaque démarrage de l'ordinateur: l'exe, sans argument, dans un processus à part
+    '(End y finit le processus). FreenauteSTART.exe.config le dirige vers les stand-ins; ses réglages
+    'd'utilisateur sont dans le user.config que Mono lui donne sous $HOME (sous un HOME de test).
+    Shared Sub Boot(noUpdate As String)
+        Dim config = Path.Combine(AppDir, "FreenauteSTART.exe.config")
+        File.WriteAllText(config, Regex.Replace(File.ReadAllText(config), "(name=""URL_6""[^>]*>\s*<value>)[^<]*", "${1}" & GatewayUrl & "sendmsg?user="))
+        Dim home = Path.Combine(AppDir, "home")
+        Dim hash = Security.Cryptography.SHA1.Create().ComputeHash(Text.Encoding.UTF8.GetBytes("file://" & Path.Combine(AppDir, "FreenauteSTART.exe")))
+        Dim settings = Directory.CreateDirectory(Path.Combine(home, ".local/share/FreenauteSTART/FreenauteSTART.exe_Url_" & BitConverter.ToString(hash).Replace("-", "").ToLower()))
+        File.WriteAllText(Path.Combine(settings.FullName, "user.config"),
+            "<configuration><configSections><sectionGroup name=""userSettings"" type=""System.Configuration.UserSettingsGroup, System"">" &
+            "<section name=""FreenauteSTART.My.MySettings"" type=""System.Configuration.ClientSettingsSection, System"" /></sectionGroup></configSections>" &
+            "<userSettings><FreenauteSTART.My.MySettings><setting name=""valNoUpdtAuto"" serializeAs=""String""><value>" & noUpdate & "</value></setting>" &
+            "<setting name=""valNamePC"" serializeAs=""String""><value>Bureau</value></setting></FreenauteSTART.My.MySettings></userSettings></configuration>")
+        Dim start As New ProcessStartInfo("mono", "FreenauteSTART.exe") With {.WorkingDirectory = AppDir, .UseShellExecute = False}
+        start.EnvironmentVariables("HOME") = home
+        Using run = Process.Start(start)
+            If Not run.WaitForExit(30000) Then run.Kill()
+            Assert.True(run.HasExited AndAlso run.ExitCode = 0, "the start run did not end")
+        End Using
+    End Sub
 
     Shared Sub Click(box As CheckBox)
         GetType(CheckBox).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {EventArgs.Empty})
@@ -134,5 +187,39 @@ Public Class MainFrmTests
         Dim again = Open()
         Assert.Equal("Bureau", again.NAME_PC_TXT.Text)
         Assert.Equal(New Point(40, 60), again.Location)
+    End Sub
+End Class
+
+Partial Public Class MainFrmTests
+    <Fact>
+    Public Sub TheStartRunSendsTheStartSmsAndEnds()
+        SaveAccount()
+        Boot(noUpdate:="1")
+        Assert.Contains(" Démarrage de l'ordinateur: Bureau le ", Delivered())
+        Assert.Contains("[ OK ]", File.ReadAllText(LogFile))
+    End Sub
+
+    <Fact>
+    Public Sub WithoutAccountTheStartRunSendsNothingAndKeepsTheWindow()
+        Dim frm = Open()
+        Assert.True(frm.Visible)
+        Assert.Equal("", Delivered())
+    End Sub
+
+    <Fact>
+    Public Sub TesterSendsATestSmsThroughTheGateway()
+        Dim frm = Open()
+        Assert.Equal({"FreenauteSTART|" & Msg(frm, "MSG_1")}, Boxes(AddressOf frm.TEST_CONF_BTN.PerformClick))
+
+        frm.IDENT_TXT.Text = "12345678"
+        frm.CLEF_TXT.Text = "mauvaiseClef"
+        Dim seen = Boxes(AddressOf frm.TEST_CONF_BTN.PerformClick)
+        Assert.Equal("Erreur Serveur", seen.Single().Split("|"c)(0))
+        Assert.Contains("403", File.ReadAllText(LogFile))
+        Assert.Equal("", Delivered())
+
+        frm.CLEF_TXT.Text = "clefSecrete"
+        Assert.Equal({"FreenauteSTART|" & Msg(frm, "MSG_TESTER")}, Boxes(AddressOf frm.TEST_CONF_BTN.PerformClick))
+        Assert.Contains(" Bonjour ceci est un message de test envoyé par FreenauteSTART", Delivered())
     End Sub
 End Class

@@ -77,6 +77,15 @@ Namespace My
                 Me("cnf_YposForm") = value
             End Set
         End Property
+
+        'La passerelle SMS de l'abonnement (URL_6) et le site de l'éditeur (URL_7): FreenauteSTART.exe.config peut les changer.
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),
+         Global.System.Configuration.DefaultSettingValueAttribute("https://smsapi.free-mobile.fr/sendmsg?user=")>
+        Public ReadOnly Property URL_6() As String
+            Get
+                Return CType(Me("URL_6"), String)
+            End Get
+        End Property
     End Class
 
     <Global.Microsoft.VisualBasic.HideModuleNameAttribute()>
