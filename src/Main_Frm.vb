@@ -31,7 +31,7 @@ Public Class Main_Frm
     Dim VersionUpdt As String = "2"
     Dim NameSoft As String = "FreenauteSTART"
     Dim NameFihUpdtSave As String = "updatFreenauteSTART.ini"
-    Dim URL_7 As String = "http://editeur.example/2016/updt/"
+    Dim URL_7 As String = My.Settings.URL_7
     Dim URL_8 As String = "http://editeur.example/?page_id=281"
     Dim AdressFihUpdt As String = URL_7 & NameFihUpdtSave
     Dim VerifUpdateWeb As Integer

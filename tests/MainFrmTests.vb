@@ -15,6 +15,7 @@ Partial Public Class MainFrmTests
     Shared ReadOnly Outbox As String = Path.Combine(AppDir, "outbox")
     Shared ReadOnly Phone As String = Path.Combine(Outbox, "12345678.txt")
     Shared ReadOnly Site As String = Path.Combine(AppDir, "site")
+    Shared ReadOnly VersionFile As String = Path.Combine(Site, "updatFreenauteSTART.ini")
     Shared ReadOnly GatewayUrl As String
 
     'Le stand-in de la passerelle SMS et du site de l'éditeur, sur un port libre, avec un seul compte.
@@ -36,6 +37,7 @@ Partial Public Class MainFrmTests
         Next
         FreenauteSTART.My.MySettings.Default.Reset()
         FreenauteSTART.My.MySettings.Default("URL_6") = GatewayUrl & "sendmsg?user="
+        FreenauteSTART.My.MySettings.Default("URL_7") = GatewayUrl
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -95,7 +97,8 @@ Partial Public Class MainFrmTests
     'd'utilisateur sont dans le user.config que Mono lui donne sous $HOME (sous un HOME de test).
     Shared Sub Boot(noUpdate As String)
         Dim config = Path.Combine(AppDir, "FreenauteSTART.exe.config")
-        File.WriteAllText(config, Regex.Replace(File.ReadAllText(config), "(name=""URL_6""[^>]*>\s*<value>)[^<]*", "${1}" & GatewayUrl & "sendmsg?user="))
+        Dim content = Regex.Replace(File.ReadAllText(config), "(name=""URL_6""[^>]*>\s*<value>)[^<]*", "${1}" & GatewayUrl & "sendmsg?user=")
+        File.WriteAllText(config, Regex.Replace(content, "(name=""URL_7""[^>]*>\s*<value>)[^<]*", "${1}" & GatewayUrl))
         Dim home = Path.Combine(AppDir, "home")
         Dim hash = Security.Cryptography.SHA1.Create().ComputeHash(Text.Encoding.UTF8.GetBytes("file://" & Path.Combine(AppDir, "FreenauteSTART.exe")))
         Dim settings = Directory.CreateDirectory(Path.Combine(home, ".local/share/FreenauteSTART/FreenauteSTART.exe_Url_" & BitConverter.ToString(hash).Replace("-", "").ToLower()))
@@ -194,6 +197,7 @@ Partial Public Class MainFrmTests
     <Fact>
     Public Sub TheStartRunSendsTheStartSmsAndEnds()
         SaveAccount()
+        File.WriteAllText(VersionFile, "3")
         Boot(noUpdate:="1")
         Assert.Contains(" Démarrage de l'ordinateur: Bureau le ", Delivered())
         Assert.Contains("[ OK ]", File.ReadAllText(LogFile))
@@ -221,5 +225,34 @@ Partial Public Class MainFrmTests
         frm.CLEF_TXT.Text = "clefSecrete"
         Assert.Equal({"FreenauteSTART|" & Msg(frm, "MSG_TESTER")}, Boxes(AddressOf frm.TEST_CONF_BTN.PerformClick))
         Assert.Contains(" Bonjour ceci est un message de test envoyé par FreenauteSTART", Delivered())
+    End Sub
+
+    <Fact>
+    Public Sub TheStartRunSendsTheUpdateNoticeBeforeTheStartSms()
+        SaveAccount()
+        File.WriteAllText(VersionFile, "3")
+        Boot(noUpdate:="0")
+        Dim sms = Delivered().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
+        Assert.Equal(2, sms.Length)
+        Assert.Contains(" Une mise à" & ChrW(160) & "jour pour FreenauteSTART est disponible ", sms(0))
+        Assert.Contains(" Démarrage de l'ordinateur: Bureau le ", sms(1))
+
+        File.Delete(Phone)
+        File.WriteAllText(VersionFile, "2")
+        Boot(noUpdate:="0")
+        Assert.Matches("^\S+ Démarrage de l'ordinateur: [^\n]+\n$", Delivered())
+    End Sub
+
+    <Fact>
+    Public Sub UpdateMenuComparesTheSitesVersion()
+        Dim frm = Open()
+        File.WriteAllText(VersionFile, "3")
+        Assert.Equal({Msg(frm, "caption") & "|" & Msg(frm, "message")}, Boxes(AddressOf frm.UPDT_MNU.PerformClick, DialogResult.No))
+        File.WriteAllText(VersionFile, "2")
+        Assert.Equal({Msg(frm, "messageVerifUpdt") & "|" & Msg(frm, "messageUPDT")}, Boxes(AddressOf frm.UPDT_MNU.PerformClick))
+
+        FreenauteSTART.My.MySettings.Default("URL_7") = "http://127.0.0.1:1/"
+        Dim offline = Open()
+        Assert.Equal({Msg(frm, "messageVerifUpdt") & "|" & Msg(frm, "messageUPDTerror")}, Boxes(AddressOf offline.UPDT_MNU.PerformClick))
     End Sub
 End Class

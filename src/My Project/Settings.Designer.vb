@@ -86,6 +86,14 @@ Namespace My
                 Return CType(Me("URL_6"), String)
             End Get
         End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),
+         Global.System.Configuration.DefaultSettingValueAttribute("http://editeur.example/2016/updt/")>
+        Public ReadOnly Property URL_7() As String
+            Get
+                Return CType(Me("URL_7"), String)
+            End Get
+        End Property
     End Class
 
     <Global.Microsoft.VisualBasic.HideModuleNameAttribute()>
