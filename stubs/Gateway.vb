@@ -8,9 +8,14 @@
 'Any other path is a file of the site folder (the version file updatFreenauteSTART.ini): that file, or 404.
 'HTTP is read off the socket: the program posts with no body and no Content-Length, which Mono's
 'HttpListener refuses with 411 where the real gateway answers.
+'Run as "Stubs.exe xdg-open <address or file>", it is the stand-in of xdg-open instead (XdgOpen.vb).
 Public Module Gateway
 
     Sub Main(args As String())
+        If args(0) = "xdg-open" Then
+            XdgOpen.Record(args(1))
+            Return
+        End If
         Serve(CInt(args(0)), args(1), args(2), args(3))
         Threading.Thread.Sleep(Threading.Timeout.Infinite)
     End Sub

@@ -16,6 +16,7 @@ Partial Public Class MainFrmTests
     Shared ReadOnly Phone As String = Path.Combine(Outbox, "12345678.txt")
     Shared ReadOnly Site As String = Path.Combine(AppDir, "site")
     Shared ReadOnly VersionFile As String = Path.Combine(Site, "updatFreenauteSTART.ini")
+    Shared ReadOnly OpenedLog As String = Path.Combine(AppDir, "opened.txt")
     Shared ReadOnly GatewayUrl As String
 
     'Le stand-in de la passerelle SMS et du site de l'éditeur, sur un port libre, avec un seul compte.
@@ -29,10 +30,13 @@ Partial Public Class MainFrmTests
         File.WriteAllText(Path.Combine(AppDir, "accounts.txt"), "12345678 clefSecrete" & vbLf)
         Stubs.Gateway.Serve(port, Path.Combine(AppDir, "accounts.txt"), Outbox, Site)
         GatewayUrl = "http://127.0.0.1:" & port & "/"
+        'Le stand-in de xdg-open en tête du PATH: il note ce qu'on lui donne à ouvrir dans opened.txt.
+        Environment.SetEnvironmentVariable("PATH", Path.GetFullPath(Path.Combine(AppDir, "../../../../stubs")) & ":" & Environment.GetEnvironmentVariable("PATH"))
+        Environment.SetEnvironmentVariable("XDG_OPEN_LOG", OpenedLog)
     End Sub
 
     Public Sub New()
-        For Each f In {Conf, LogFile, ErrorLog, Phone}
+        For Each f In {Conf, LogFile, ErrorLog, Phone, OpenedLog}
             File.Delete(f)
         Next
         FreenauteSTART.My.MySettings.Default.Reset()
@@ -109,11 +113,21 @@ Partial Public Class MainFrmTests
             "<setting name=""valNamePC"" serializeAs=""String""><value>Bureau</value></setting></FreenauteSTART.My.MySettings></userSettings></configuration>")
         Dim start As New ProcessStartInfo("mono", "FreenauteSTART.exe") With {.WorkingDirectory = AppDir, .UseShellExecute = False}
         start.EnvironmentVariables("HOME") = home
-        Using run = Process.Start(start)
+        Using run = System.Diagnostics.Process.Start(start)
             If Not run.WaitForExit(30000) Then run.Kill()
             Assert.True(run.HasExited AndAlso run.ExitCode = 0, "the start run did not end")
         End Using
     End Sub
+
+    'Ce que xdg-open a noté, dès qu'il y en a count lignes (il tourne à part).
+    Shared Function Opened(count As Integer) As String()
+        Dim waited = Stopwatch.StartNew()
+        Do
+            Dim lines = If(File.Exists(OpenedLog), File.ReadAllLines(OpenedLog), {})
+            If lines.Length >= count OrElse waited.ElapsedMilliseconds > 15000 Then Return lines
+            Threading.Thread.Sleep(100)
+        Loop
+    End Function
 
     Shared Sub Click(box As CheckBox)
         GetType(CheckBox).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(box, {EventArgs.Empty})
@@ -254,5 +268,25 @@ Partial Public Class MainFrmTests
         FreenauteSTART.My.MySettings.Default("URL_7") = "http://127.0.0.1:1/"
         Dim offline = Open()
         Assert.Equal({Msg(frm, "messageVerifUpdt") & "|" & Msg(frm, "messageUPDTerror")}, Boxes(AddressOf offline.UPDT_MNU.PerformClick))
+    End Sub
+
+    <Fact>
+    Public Sub HelpOpensTheWebPagesThroughTheDesktop()
+        Dim frm = Open()
+        frm.HELP_WEB_MNU.PerformClick()
+        Assert.Equal({Msg(frm, "URL_1")}, Opened(1))
+        frm.HELP_BTN.PerformClick()
+        Assert.Equal({Msg(frm, "URL_1"), Msg(frm, "URL_5")}, Opened(2))
+    End Sub
+
+    <Fact>
+    Public Sub OpenLogHandsTheLogFileToTheDesktop()
+        Dim frm = Open()
+        Assert.Equal({"FreenauteSMS|" & Msg(frm, "MSG_3")}, Boxes(AddressOf frm.OPN_LOG_MNU.PerformClick))
+        Assert.False(File.Exists(OpenedLog))
+
+        File.WriteAllText(LogFile, "SMS envoyé")
+        frm.OPN_LOG_MNU.PerformClick()
+        Assert.Equal(LogFile, Path.GetFullPath(Opened(1).Single()))
     End Sub
 End Class
