@@ -5,7 +5,7 @@ Imports Microsoft.Win32
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 'Les tâches de Main_Frm, par ses boutons, ses menus et ses champs, comme le programme les assemble.
-Partial Public Class MainFrmTests
+Public Class MainFrmTests
     Implements IDisposable
 
     Shared ReadOnly AppDir As String = Application.StartupPath
@@ -205,9 +205,6 @@ Partial Public Class MainFrmTests
         Assert.Equal("Bureau", again.NAME_PC_TXT.Text)
         Assert.Equal(New Point(40, 60), again.Location)
     End Sub
-End Class
-
-Partial Public Class MainFrmTests
     <Fact>
     Public Sub TheStartRunSendsTheStartSmsAndEnds()
         SaveAccount()
