@@ -205,6 +205,7 @@ Public Class MainFrmTests
         Assert.Equal("Bureau", again.NAME_PC_TXT.Text)
         Assert.Equal(New Point(40, 60), again.Location)
     End Sub
+
     <Fact>
     Public Sub TheStartRunSendsTheStartSmsAndEnds()
         SaveAccount()
