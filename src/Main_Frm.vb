@@ -203,6 +203,7 @@ Public Class Main_Frm
                 Dim regCURuser As RegistryKey = Registry.CurrentUser
                 Dim ListAllAppRun As RegistryKey = regCURuser.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Run")
                 ListAllAppRun.SetValue("FreenauteSTART", valRegist, RegistryValueKind.String)
+                ListAllAppRun.Close()
                 VAR_START_TXT.Text = 1
                 If VAR_MINI_TXT.Text = 0 Then
                     MessageBox.Show(MSG_START, "FreenauteSTART", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -212,7 +213,8 @@ Public Class Main_Frm
             End If
         ElseIf START_CHK.Checked = False Then
             Dim regCURuser As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
-            regCURuser.DeleteValue("FreenauteSTART")
+            regCURuser.DeleteValue("FreenauteSTART", False)
+            regCURuser.Close()
             VAR_START_TXT.Text = 0
             VAR_MINI_TXT.Text = 0
         End If
@@ -238,7 +240,7 @@ Public Class Main_Frm
         SEND_SMS = svIDENT
         Try
             Dim WR As WebRequest
-            WR = WebRequest.Create(URL_6 & svIDENT & "&pass=" & svCLEF & "&msg=" & svMESS)
+            WR = WebRequest.Create(URL_6 & Uri.EscapeDataString(svIDENT) & "&pass=" & Uri.EscapeDataString(svCLEF) & "&msg=" & Uri.EscapeDataString(svMESS))
             WR.Method = "POST"
             Dim RESPONS As WebResponse
             RESPONS = WR.GetResponse
@@ -336,22 +338,24 @@ Public Class Main_Frm
     'Lance le cryptage du fichier de configuration 
     Public Sub ENCRYPT_FILE(ByVal sInputFilename As String, ByVal sOutputFilename As String, ByVal sKey As String)
         Try
-            Dim fsInput As New System.IO.FileStream(sInputFilename, System.IO.FileMode.Open, System.IO.FileAccess.Read)
-            Dim fsEncrypted As New System.IO.FileStream(sOutputFilename, System.IO.FileMode.Create, System.IO.FileAccess.Write)
+            Using fsInput As New System.IO.FileStream(sInputFilename, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+                Using fsEncrypted As New System.IO.FileStream(sOutputFilename, System.IO.FileMode.Create, System.IO.FileAccess.Write)
 
-            Dim DES As New System.Security.Cryptography.DESCryptoServiceProvider With {
-                    .Key = System.Text.Encoding.Default.GetBytes(sKey),
-                    .IV = System.Text.Encoding.Default.GetBytes(sKey)
-                }
-            Dim desencrypt As ICryptoTransform = DES.CreateEncryptor()
-            Dim cryptostream As New CryptoStream(fsEncrypted, desencrypt, System.Security.Cryptography.CryptoStreamMode.Write)
+                    Dim DES As New System.Security.Cryptography.DESCryptoServiceProvider With {
+                            .Key = System.Text.Encoding.Default.GetBytes(sKey),
+                            .IV = System.Text.Encoding.Default.GetBytes(sKey)
+                        }
+                    Dim desencrypt As ICryptoTransform = DES.CreateEncryptor()
+                    Dim cryptostream As New CryptoStream(fsEncrypted, desencrypt, System.Security.Cryptography.CryptoStreamMode.Write)
 
-            Dim bytearrayinput(fsInput.Length - 1) As Byte
-            fsInput.Read(bytearrayinput, 0, bytearrayinput.Length)
-            cryptostream.Write(bytearrayinput, 0, bytearrayinput.Length)
+                    Dim bytearrayinput(fsInput.Length - 1) As Byte
+                    fsInput.Read(bytearrayinput, 0, bytearrayinput.Length)
+                    cryptostream.Write(bytearrayinput, 0, bytearrayinput.Length)
 
-            fsInput.Close()
-            cryptostream.Close()
+                    fsInput.Close()
+                    cryptostream.Close()
+                End Using
+            End Using
             File.Delete(APPX & "tempfile.txt") 'Suppression du fichier de configuration non crypté
         Catch ex As Exception
             ALERT_ERROR("EncryptFile", ex.Message & "--" & ex.GetType.ToString)
@@ -366,15 +370,17 @@ Public Class Main_Frm
             DES.Key = System.Text.Encoding.Default.GetBytes(sKey)
             DES.IV = System.Text.Encoding.Default.GetBytes(sKey)
 
-            Dim fsread As New System.IO.FileStream(sInputFilename, FileMode.Open, FileAccess.Read)
-            Dim desdecrypt As ICryptoTransform = DES.CreateDecryptor()
-            Dim cryptostreamDecr As New CryptoStream(fsread, desdecrypt, System.Security.Cryptography.CryptoStreamMode.Read)
-            Dim fsDecrypted As New StreamWriter(sOutputFilename)
+            Using fsread As New System.IO.FileStream(sInputFilename, FileMode.Open, FileAccess.Read)
+                Dim desdecrypt As ICryptoTransform = DES.CreateDecryptor()
+                Dim cryptostreamDecr As New CryptoStream(fsread, desdecrypt, System.Security.Cryptography.CryptoStreamMode.Read)
+                Using fsDecrypted As New StreamWriter(sOutputFilename)
 
-            fsDecrypted.Write(New StreamReader(cryptostreamDecr).ReadToEnd)
-            fsDecrypted.Flush()
-            fsDecrypted.Close()
-            fsread.Close()
+                    fsDecrypted.Write(New StreamReader(cryptostreamDecr).ReadToEnd)
+                    fsDecrypted.Flush()
+                    fsDecrypted.Close()
+                End Using
+                fsread.Close()
+            End Using
         Catch ex As Exception
             ALERT_ERROR("DecryptFile", ex.Message & "--" & ex.GetType.ToString)
         End Try
@@ -404,6 +410,8 @@ Public Class Main_Frm
             End If
         Catch ex As System.Net.WebException
             MessageBox.Show(messageUPDTerror, messageVerifUpdt, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Catch ex As Exception
+            ALERT_ERROR("UpdtVerif", ex.Message & "--" & ex.GetType.ToString)
         End Try
     End Sub
     'Message si la version web est supérieur donc il défini qu'il y a une mise à jour disponible Versions Stables
@@ -422,8 +430,10 @@ Public Class Main_Frm
                 MessageBox.Show(messageUPDT, messageVerifUpdt, MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
         Catch ex As System.Net.WebException
-            File.Create(FolderTemp & "\" & NameFihUpdtSave)
+            File.Create(FolderTemp & "\" & NameFihUpdtSave).Close()
             MessageBox.Show(messageUPDTerror, messageVerifUpdt, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Catch ex As Exception
+            ALERT_ERROR("UpdtVerifClick", ex.Message & "--" & ex.GetType.ToString)
         End Try
     End Sub
     'Message si la version web est supérieur donc il défini qu'il y a une mise à jour disponible Versions faible

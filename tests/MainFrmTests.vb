@@ -266,6 +266,8 @@ Public Class MainFrmTests
         FreenauteSTART.My.MySettings.Default("URL_7") = "http://127.0.0.1:1/"
         Dim offline = Open()
         Assert.Equal({Msg(frm, "messageVerifUpdt") & "|" & Msg(frm, "messageUPDTerror")}, Boxes(AddressOf offline.UPDT_MNU.PerformClick))
+        'Le fichier laissé par l'échec est fermé: Windows ne pourrait pas le supprimer à la vérification suivante.
+        File.Open(Path.Combine(Msg(frm, "FolderTemp"), Msg(frm, "NameFihUpdtSave")), FileMode.Open, FileAccess.ReadWrite, FileShare.None).Close()
     End Sub
 
     <Fact>
