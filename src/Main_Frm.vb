@@ -94,7 +94,7 @@ Public Class Main_Frm
 
     Private Sub Main_Frm_MouseDown(sender As Object, e As MouseEventArgs) Handles MyBase.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Right Then
-            Menu_Main.Show(New Point(Windows.Forms.Cursor.Position.X, Windows.Forms.Cursor.Position.Y))
+            Menu_Main.Show(Windows.Forms.Cursor.Position)
         End If
     End Sub
     Private Sub Main_Frm_MouseMove(sender As Object, e As MouseEventArgs) Handles MyBase.MouseMove
@@ -244,7 +244,7 @@ Public Class Main_Frm
             WR.Method = "POST"
             Dim RESPONS As WebResponse
             RESPONS = WR.GetResponse
-            LOG_SMS(CType(RESPONS, HttpWebResponse).StatusDescription.ToString)
+            LOG_SMS(CType(RESPONS, HttpWebResponse).StatusDescription)
             RESPONS.Close()
             VERIF_SEND_MESS = 0
         Catch ex As Exception
@@ -303,9 +303,7 @@ Public Class Main_Frm
     'Procédure de cryptage des données du compte free et configuration
     Public Sub CRYPT_CONF()
         Try
-            Dim FileCrypt As String
             If File.Exists(APPX & "tempfile.txt") Then 'Vérifie présence du fichier de configuration et crypte le fichier.
-                FileCrypt = APPX & "tempfile.txt"
                 ENCRYPT_FILE(APPX & "tempfile.txt", APPX & "conf.ini", "8hRdTs4B") 'Crypte le fichier de configuration Tempfile.txt
             End If
             DECRYPT_CONF() 'Décrypte le fichier de configuration afin de pouvoir le lire.
@@ -319,9 +317,7 @@ Public Class Main_Frm
     'Procédure de décryptage des données du compte free et configuration
     Public Sub DECRYPT_CONF()
         Try
-            Dim FileDeCrypt As String
             If File.Exists(APPX & "conf.ini") Then
-                FileDeCrypt = APPX & "conf.ini"
                 DECRYPT_FILE(APPX & "conf.ini", APPX & "Dconf.ini", "8hRdTs4B") 'Décrypte le fichier conf.ini et le stock sous forme de fichier Dconf.ini
                 Conf_Lsb.Items.AddRange(System.IO.File.ReadAllLines(APPX & "Dconf.ini")) 'Charge les données de Dconf.ini dans une liste même si le fichier contien plusieurs lignes
                 File.Delete(APPX & "Dconf.ini") 'Supprime le fichier de conf décrypté
@@ -461,10 +457,6 @@ Public Class Main_Frm
     'Créer un fichier log sur une erreur survenue avec les informations le message d'erreur.
     Public Function ALERT_ERROR(ByVal numERROR As String, ByVal NotifERROR As String) As String
         Dim AfficheErrorClient As String = "FreenauteSTART à rencontré un probléme! Un rapport a étais créé dans le répertoire d'installation du logiciel. Le programme va continuer."
-        Dim retERROR As String
-
-        retERROR = numERROR
-
         Dim SWerror As StreamWriter
         SWerror = File.AppendText(APPX & "errorFile.log")
         SWerror.Write("----------------------------------------------------------------------------------")
@@ -481,7 +473,7 @@ Public Class Main_Frm
 
         MessageBox.Show(AfficheErrorClient, "FreenauteSTART - Error -", MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
-        Return retERROR
+        Return numERROR
 
     End Function
 End Class
