@@ -212,9 +212,9 @@ Public Class Main_Frm
                 Exit Sub
             End If
         ElseIf START_CHK.Checked = False Then
-            Dim regCURuser As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
-            regCURuser.DeleteValue("FreenauteSTART", False)
-            regCURuser.Close()
+            Dim ListAllAppRun As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
+            ListAllAppRun.DeleteValue("FreenauteSTART", False)
+            ListAllAppRun.Close()
             VAR_START_TXT.Text = 0
             VAR_MINI_TXT.Text = 0
         End If
